@@ -179,7 +179,7 @@ Partial Public Class FA_FAHome
 
                     doc = _doc.Retrieve(_Ctr).ElementAtOrDefault(0)
                     If Not doc Is Nothing Then
-                        RunScript("$('#lblDocName').text('" & HttpUtility.JavaScriptStringEncode(doc.Salutation) & " " & HttpUtility.JavaScriptStringEncode(StrConv(doc.DocName, vbProperCase)) & "');")
+                        RunScript("$('#lblDocName').text('" & HttpUtility.JavaScriptStringEncode(doc.Salutation) & " " & HttpUtility.JavaScriptStringEncode(StrConv(doc.DocName, vbProperCase)) & "');", True)
 
                         Dim objSBLLOUT As New SettingsBLL
                         Dim objSDtoOUT As New DoctorSettingsDto
