@@ -16,7 +16,7 @@ Public Class MasterPageTests
         Assert.True(scripts.Count >= 4)
         For Each script As Match In scripts
             Dim url As New Uri(New Uri(BaseUrl & "FA/Home.aspx"), WebUtility.HtmlDecode(script.Groups(1).Value))
-            Dim response As HttpResponseMessage = Client.GetAsync(url).Result
+            Dim response As HttpResponseMessage = NewClient().GetAsync(url).Result
             Assert.True(response.IsSuccessStatusCode, url.ToString)
             Assert.True(response.Content.ReadAsStringAsync().Result.Length > 1000, url.ToString)
         Next

@@ -13,17 +13,16 @@ Public Module Site
         Dim query As String = String.Format("stubs/SignIn.aspx?UserCode={0}&UserName={1}&UserRealName={2}&Designation={3}&DoCode={4}&OutletCode=OU9",
                                             Uri.EscapeDataString(userCode), Uri.EscapeDataString(userName), Uri.EscapeDataString(realName),
                                             Uri.EscapeDataString(designation), Uri.EscapeDataString(doCode))
-        Dim response As HttpResponseMessage = Client.GetAsync(query).Result
+        Dim response As HttpResponseMessage = NewClient().GetAsync(query).Result
         Assert.Equal(HttpStatusCode.OK, response.StatusCode)
         Assert.EndsWith("/FA/Home.aspx", response.RequestMessage.RequestUri.AbsolutePath)
         Return response.Content.ReadAsStringAsync().Result
     End Function
 
-    Public ReadOnly Property Client As HttpClient
-        Get
-            Return New HttpClient(New HttpClientHandler With {.CookieContainer = New CookieContainer}) With {.BaseAddress = New Uri(BaseUrl)}
-        End Get
-    End Property
+    ''' <summary>A client of its own, with its own cookies and so its own session.</summary>
+    Public Function NewClient() As HttpClient
+        Return New HttpClient(New HttpClientHandler With {.CookieContainer = New CookieContainer}) With {.BaseAddress = New Uri(BaseUrl)}
+    End Function
 
     ''' <summary>Runs statements on the site's database; values are @p0, @p1, ...</summary>
     Public Sub Execute(ByVal sql As String, ByVal ParamArray values() As Object)

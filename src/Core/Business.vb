@@ -50,7 +50,7 @@ Namespace Cylaza.Sysatro.CAS.Core
         Public Function GetHospitalSettings() As HospitalSettingsDto
             Dim settings As New HospitalSettingsDto
             Dim table As DataTable = Query("SELECT HideDrHomePageData FROM HospitalSettings", Nothing)
-            If table.Rows.Count > 0 AndAlso Not IsDBNull(table.Rows(0)("HideDrHomePageData")) Then
+            If table.Rows.Count > 0 Then
                 settings.HideDrHomePageData = table.Rows(0)("HideDrHomePageData")
             End If
             Return settings
