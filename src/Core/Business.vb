@@ -38,7 +38,7 @@ Namespace Cylaza.Sysatro.CAS.Core
         Public Function Retrieve(ByVal criteria As Criteria) As List(Of DoctorDto)
             Dim doctors As New List(Of DoctorDto)
             For Each row As DataRow In Query("SELECT Salutation, DocName FROM Doctor", criteria).Rows
-                doctors.Add(New DoctorDto With {.Salutation = row("Salutation") & "", .DocName = row("DocName") & ""})
+                doctors.Add(New DoctorDto With {.Salutation = row("Salutation") & "", .DocName = row("DocName")})
             Next
             Return doctors
         End Function
@@ -59,7 +59,7 @@ Namespace Cylaza.Sysatro.CAS.Core
         ''' <summary>The doctor's settings; the defaults when the doctor has none or no code is given.</summary>
         Public Function GetDoctorSettings(ByVal doctorCode As String) As DoctorSettingsDto
             Dim settings As New DoctorSettingsDto
-            Dim table As DataTable = Query("SELECT IFNULL(IdleTimoutMinutes, 0) AS IdleTimoutMinutes, IFNULL(AutoRefresh, 0) AS AutoRefresh " &
+            Dim table As DataTable = Query("SELECT IFNULL(IdleTimoutMinutes, 0) AS IdleTimoutMinutes, AutoRefresh " &
                                            "FROM DoctorSettings WHERE DoCode = @p0", Nothing, doctorCode)
             If table.Rows.Count > 0 Then
                 settings.IdleTimoutMinutes = table.Rows(0)("IdleTimoutMinutes")
@@ -80,7 +80,7 @@ Namespace Cylaza.Sysatro.CAS.Core
         ''' <summary>The menu items that the user has rights to in the module at the hospital, ordered by group.</summary>
         Public Function GetUserMenuData(ByVal hoCode As String, ByVal userCode As String, ByVal userName As String, ByVal moduleCode As String,
                                         ByVal rightType As String, ByVal menuType As String) As DataTable
-            Return Query("SELECT g.MenuGroupId, g.MenuGroup, m.MenuId, m.MenuName, m.MenuUrl, IFNULL(m.ReportCode, 0) AS ReportCode, m.Module " &
+            Return Query("SELECT g.MenuGroupId, g.MenuGroup, m.MenuId, m.MenuName, m.MenuUrl, m.ReportCode, m.Module " &
                          "FROM Menu m JOIN MenuGroup g ON g.MenuGroupId = m.MenuGroupId JOIN UserMenuRights r ON r.MenuId = m.MenuId " &
                          "WHERE r.MH_CODE = @p0 AND r.UserCode = @p1 AND m.Module = @p2 AND g.MenuGroupId > 0 " &
                          "ORDER BY g.MenuGroupId, m.MenuId", Nothing, hoCode, userCode, moduleCode)
