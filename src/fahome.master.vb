@@ -90,7 +90,7 @@ Partial Public Class FA_FAHome
                 End If
             Else
                 _Ctr.Clear()
-                _Ctr.Add("MH_Code", "=", Session("HoCode").ToString, "")
+                _Ctr.Add("MH_Code", "=", Convert.ToString(Session("HoCode")), "")
                 Dim hostDt As DataTable = _MhospitalBLL.RetrieveAsDt(_Ctr)
                 If Not IsNothing(hostDt) AndAlso hostDt.Rows.Count > 0 Then
                     lblHospital.InnerText = hostDt.Rows(0).Item("MultiHospitalName")
@@ -152,6 +152,7 @@ Partial Public Class FA_FAHome
                 Else
                     If Not IsDBNull(_dtMultiHosp.Rows(0).Item("MHC_ADD1")) Then
                         _Address = _dtMultiHosp.Rows(0).Item("MHC_ADD1")
+                        lblHospitalAddress.InnerText = _Address
                     End If
                 End If
 
@@ -274,13 +275,14 @@ Partial Public Class FA_FAHome
 
             If _tempMenuId > 0 Then
                 _sb.AppendLine("</article>")
+                _sb.AppendLine("</div>")
             End If
 
             If Dt_Menu.Rows.Count > 0 Then
                 menuContainer.InnerHtml = _sb.ToString
                 divHomeMenu.Visible = True
             Else
-                menuContainer.InnerHtml = "<div style='margin-top:10px;padding-left:10px;font-size:12px;'>There is no menu available for you. You have no rights !<div>"
+                menuContainer.InnerHtml = "<div style='margin-top:10px;padding-left:10px;font-size:12px;'>There is no menu available for you. You have no rights !</div>"
                 divHomeMenu.Visible = False
             End If
             _returnValue = True

@@ -46,16 +46,19 @@ Public Class MasterPageTests
         Assert.Equal("", HiddenValue(OpenHome("T2U", "user2"), "hidHideHome"))
     End Sub
 
-    ' Job 3: a central-hospital installation takes the address of the session's hospital.
+    ' Job 3: a central-hospital installation takes the address lines of the session's hospital.
+    ' Unless HideDrHomePageData is Y, the hospital's first address line then replaces them.
     <Fact>
     Public Sub CentralInstallationShowsTheHospitalsAddress()
         SetInstallation(True)
         AddUser("T3U", New Object() {"T3H", "Third Hospital", "3 Hill Road", Nothing, "Salem", "636001"})
+        Execute("UPDATE HospitalSettings SET HideDrHomePageData = 'Y'")
         Try
             Dim page As String = OpenHome("T3U", "user3")
             Assert.Contains(">Third Hospital</h1>", page)
             Assert.Contains(">3 Hill Road, Salem, 636001</h2>", page)
         Finally
+            Execute("UPDATE HospitalSettings SET HideDrHomePageData = 'N'")
             SetInstallation(False)
         End Try
     End Sub
@@ -121,10 +124,10 @@ Public Class MasterPageTests
         Assert.DoesNotContain("id=""divHomeMenu""", page)
     End Sub
 
-    ' Job 8: a failure is logged and the page still renders.
+    ' Job 8: a failure is logged and the page still renders: here the installation has no hospital record.
     <Fact>
     Public Sub FailureIsLoggedAndThePageRenders()
-        SetInstallation(True)
+        Execute("DELETE FROM Hospital")
         Try
             Dim page As String = OpenHome("T8U", "user8")
             Assert.Contains("</html>", page)
