@@ -135,10 +135,9 @@ Partial Public Class FA_FAHome
                 End If
             End If
 
-            Dim Temp_trimte As Char() = New Char() {","c}
-            _Address = _Address.Trim.TrimEnd(Temp_trimte)
+            _Address = _Address.Trim.TrimEnd(","c)
 
-            lblHospitalAddress.InnerText = _Address.Trim.TrimEnd(Temp_trimte)
+            lblHospitalAddress.InnerText = _Address.Trim.TrimEnd(","c)
 
             _dtMultiHosp = _mst.GetMultiHospital(Session("usercode"), Session("HoCode"))
 
