@@ -2,7 +2,7 @@ Public Class MasterPageTests
 
     Private Shared ReadOnly Hospital9 As Object() = {"T9H", "Ninth Hospital", "9 Bay Road", Nothing, Nothing, Nothing}
 
-    ' Job 1: the signed-in user's page with its content, user panel, date, footer and scripts.
+    ' The signed-in user's page with its content, user panel, date, footer and scripts.
     <Fact>
     Public Sub SignedInUserGetsTheWholePage()
         Dim page As String = OpenHome("T1U", "pmenon", "PRIYA MENON", "ACCOUNTS OFFICER")
@@ -28,7 +28,7 @@ Public Class MasterPageTests
         Assert.Equal(2, Regex.Matches(page, "\n\s*Kavya\s*(</span>|<img)").Count)
     End Sub
 
-    ' Job 2: a user of one hospital.
+    ' A user of one hospital.
     <Fact>
     Public Sub OneHospitalUserGetsItsHeaderAndSettings()
         SetInstallation(False)
@@ -46,7 +46,7 @@ Public Class MasterPageTests
         Assert.Equal("", HiddenValue(OpenHome("T2U", "user2"), "hidHideHome"))
     End Sub
 
-    ' Job 3: a central-hospital installation takes the address lines of the session's hospital.
+    ' A central-hospital installation takes the address lines of the session's hospital.
     ' Unless HideDrHomePageData is Y, the hospital's first address line then replaces them.
     <Fact>
     Public Sub CentralInstallationShowsTheHospitalsAddress()
@@ -63,7 +63,7 @@ Public Class MasterPageTests
         End Try
     End Sub
 
-    ' Job 4: a user of several hospitals chooses one.
+    ' A user of several hospitals chooses one.
     <Fact>
     Public Sub SeveralHospitalsUserGetsTheHospitalList()
         AddUser("T4U", New Object() {"T4A", "Fourth North", Nothing, Nothing, Nothing, Nothing},
@@ -74,7 +74,7 @@ Public Class MasterPageTests
         Assert.Contains("var HoCode = '';", page)
     End Sub
 
-    ' Job 5: the session's doctor, with and without settings.
+    ' The session's doctor, with and without settings.
     <Fact>
     Public Sub DoctorGetsNameIdleTimerAndAutoRefresh()
         Execute("INSERT OR REPLACE INTO Doctor VALUES ('T5D', 'Dr.', 'SUNIL KUMAR'), ('T5E', 'Dr.', 'LATA DEV')")
@@ -91,7 +91,7 @@ Public Class MasterPageTests
         Assert.Equal("N", HiddenValue(page, "hdnPageAutoRefresh"))
     End Sub
 
-    ' Job 6: the marked IP and unmarked doctors, not the OP ones.
+    ' The marked IP and unmarked doctors, not the OP ones.
     <Fact>
     Public Sub MarkedDoctorsFillDocCodeTemp()
         AddUser("T6U", New Object() {"T6H", "Sixth Hospital", Nothing, Nothing, Nothing, Nothing})
@@ -102,7 +102,7 @@ Public Class MasterPageTests
         Assert.Equal({"T6A", "T6C"}, codes)
     End Sub
 
-    ' Job 7: the user's FA menu, and the text for a user with no menu rights.
+    ' The user's FA menu, and the text for a user with no menu rights.
     <Fact>
     Public Sub MenuHoldsTheUsersItems()
         AddUser("T7U", New Object() {"T7H", "Seventh Hospital", Nothing, Nothing, Nothing, Nothing})
@@ -124,7 +124,7 @@ Public Class MasterPageTests
         Assert.DoesNotContain("id=""divHomeMenu""", page)
     End Sub
 
-    ' Job 8: a failure is logged and the page still renders: here the installation has no hospital record.
+    ' A failure is logged and the page still renders: here the installation has no hospital record.
     <Fact>
     Public Sub FailureIsLoggedAndThePageRenders()
         Execute("DELETE FROM Hospital")
